@@ -1,3 +1,5 @@
+using com.CryptoTools;
+
 using System;
 using System.Drawing;
 using System.ComponentModel;
@@ -6,7 +8,7 @@ using System.IO;
 
 namespace CryptoMD5
 {
-	public class CryptoMD5Form : System.Windows.Forms.Form
+	public partial class CryptoMD5Form : System.Windows.Forms.Form
 	{
 		internal System.Windows.Forms.Label file_label;
 		internal System.Windows.Forms.Label text_label;
@@ -23,10 +25,14 @@ namespace CryptoMD5
 		/// </summary>
 		private System.ComponentModel.Container components = null;
 
+		/// <summary>
+		/// constructor
+		///	</summary>
 		public CryptoMD5Form()
 		{
 			//
 			// Required for Windows Form Designer support
+			// the controls in the GUI!
 			//
 			InitializeComponent();
 		}
@@ -36,6 +42,7 @@ namespace CryptoMD5
 		/// </summary>
 		protected override void Dispose( bool disposing )
 		{
+			// From a finalizer disposing is false, and managed components must not be touched.
 			if( disposing )
 			{
 				if (components != null) 
@@ -172,6 +179,7 @@ namespace CryptoMD5
 
 		/// <summary>
 		/// The main entry point for the application.
+		/// Windows Forms needs a single-threaded apartment for COM parts such as common dialogs.
 		/// </summary>
 		[STAThread]
 		static void Main() 
@@ -179,6 +187,9 @@ namespace CryptoMD5
 			System.Windows.Forms.Application.Run(new CryptoMD5Form());
 		}
 
+		/// <summary> Hashes the entered text with MD5 and shows the result
+		/// in the output text box
+		/// </summary>
 		private void encrypt_btn_Click(object sender, System.EventArgs e)
 		{
 
@@ -213,6 +224,7 @@ namespace CryptoMD5
 			com.CryptoTools.CryptoMD5 md5 = new com.CryptoTools.CryptoMD5();
 			// The path is read from the label, which Browse fills only after an OK result; until
 			// then it still holds its initial empty text.
+			// The path is the label's text, so whatever it shows is hashed.
 			md5_file.Text = md5.EncryptFile(filename.Text);
 		
 		}
