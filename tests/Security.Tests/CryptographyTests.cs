@@ -1,11 +1,12 @@
 using System;
 using System.IO;
 using System.Text;
-using com.CryptoTools;
 using Xunit;
 
 namespace Security.Tests
 {
+	using com.CryptoTools;
+
 	public class SymmetricTests
 	{
 		static readonly byte[] iv = { 1, 2, 3, 4, 5, 6, 7, 8 };
@@ -136,7 +137,7 @@ namespace Security.Tests
 		[Fact]
 		public void Hex_digests_of_bytes_text_and_unicode_text()
 		{
-			com.CryptoTools.CryptoMD5 md5 = new com.CryptoTools.CryptoMD5();
+			CryptoMD5 md5 = new CryptoMD5();
 			Assert.Equal("d41d8cd98f00b204e9800998ecf8427e", md5.Encrypt(new byte[0]));
 			Assert.Equal("900150983cd24fb0d6963f7d28e17f72", md5.EncryptText("abc"));
 			Assert.Equal("ce1473cf80c6b3fda8e3dfc006adc315", md5.EncryptTextU("abc"));
@@ -148,7 +149,7 @@ namespace Security.Tests
 		{
 			string file = Path.GetTempFileName();
 			File.WriteAllText(file, "abc");
-			Assert.Equal("900150983cd24fb0d6963f7d28e17f72", new com.CryptoTools.CryptoMD5().EncryptFile(file));
+			Assert.Equal("900150983cd24fb0d6963f7d28e17f72", new CryptoMD5().EncryptFile(file));
 		}
 	}
 

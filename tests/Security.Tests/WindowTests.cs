@@ -48,5 +48,31 @@ namespace Security.Tests
 			Click(form, "exit_btn");
 			Assert.True(form.IsDisposed);
 		}
+
+		static void EncryptAndDecrypt(Form form)
+		{
+			const string text = "first line\nsecond line\nthird";
+			Control password = form.Controls["password"], box = form.Controls["text_to_encrypt"];
+			password.Text = "s3cret";
+			box.Text = text;
+			Click(form, "encrypt_btn");
+			string encrypted = box.Text;
+			Assert.NotEqual(text, encrypted);
+			Assert.Equal(32, Convert.FromBase64String(encrypted).Length);
+			Click(form, "decrypt_btn");
+			Assert.Equal(text, box.Text);
+			box.Text = encrypted;
+			password.Text = "other";
+			Click(form, "decrypt_btn");
+			Assert.NotEqual(text, box.Text);
+			Click(form, "exit_btn");
+			Assert.True(form.IsDisposed);
+		}
+
+		[Fact]
+		public void DES_window_encrypts_decrypts_and_Exit_closes_it()
+		{
+			EncryptAndDecrypt(Show(new CryptoDES.Form1()));
+		}
 	}
 }

@@ -44,4 +44,26 @@ Public Class WindowTests
         Assert.True(form.IsDisposed)
     End Sub
 
+    <Fact>
+    Public Sub DES_window_encrypts_decrypts_and_Exit_closes_it()
+        Dim text As String = "first line" & vbLf & "second line" & vbLf & "third"
+        Dim form As Form = ShowForm(New CryptoDES.Form1())
+        Dim password As Control = form.Controls("password")
+        Dim box As Control = form.Controls("text_to_encrypt")
+        password.Text = "s3cret"
+        box.Text = text
+        Click(form, "encrypt_btn")
+        Dim encrypted As String = box.Text
+        Assert.NotEqual(text, encrypted)
+        Assert.Equal(32, Convert.FromBase64String(encrypted).Length)
+        Click(form, "decrypt_btn")
+        Assert.Equal(text, box.Text)
+        box.Text = encrypted
+        password.Text = "other"
+        Click(form, "decrypt_btn")
+        Assert.NotEqual(text, box.Text)
+        Click(form, "exit_btn")
+        Assert.True(form.IsDisposed)
+    End Sub
+
 End Class

@@ -1,5 +1,10 @@
+Option Strict On
+Option Explicit On
+Imports com.CryptoTools
+
+
 Namespace CryptoDES
-Public Class Form1
+Partial Public Class Form1
 
     Public Sub New()
         MyBase.New()
@@ -16,7 +21,9 @@ Public Class Form1
 
     Private Sub encrypt_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles encrypt_btn.Click
         'Encrypt
+        'encrypt a normal string to DES
         Dim objCrypto As New com.CryptoTools.CryptoDES
+        'create des-key from password-string, then des-encrypt the text-string
         objCrypto.DeriveKeyFromPassword(Me.password.Text, Nothing, 1000)
         objCrypto.EncryptText(Me.text_to_encrypt.Text)
 
@@ -28,10 +35,12 @@ Public Class Form1
 
     Private Sub decrypt_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles decrypt_btn.Click
         'First we need to do some Base64 decoding (decrypt).
+        'transfer the Base64-encoded string to a DES encoded string
         Dim objBase64 As New com.CryptoTools.CryptoBase64
         objBase64.Decrypt(Me.text_to_encrypt.Text)
 
         'Decrypt
+        'decrypt the DES string to a normal string
         Dim objCrypto As New com.CryptoTools.CryptoDES
         objCrypto.DeriveKeyFromPassword(Me.password.Text, Nothing, 1000)
         Me.text_to_encrypt.Text = objCrypto.DecryptText(objBase64.Result)
