@@ -49,8 +49,10 @@ namespace Security.Tests
 			Assert.True(form.IsDisposed);
 		}
 
-		static void EncryptAndDecrypt(Form form)
+		[Fact]
+		public void DES_window_encrypts_decrypts_and_Exit_closes_it()
 		{
+			Form form = Show(new CryptoDES.Form1());
 			const string text = "first line\nsecond line\nthird";
 			Control password = form.Controls["password"], box = form.Controls["text_to_encrypt"];
 			password.Text = "s3cret";
@@ -67,12 +69,6 @@ namespace Security.Tests
 			Assert.NotEqual(text, box.Text);
 			Click(form, "exit_btn");
 			Assert.True(form.IsDisposed);
-		}
-
-		[Fact]
-		public void DES_window_encrypts_decrypts_and_Exit_closes_it()
-		{
-			EncryptAndDecrypt(Show(new CryptoDES.Form1()));
 		}
 	}
 }
