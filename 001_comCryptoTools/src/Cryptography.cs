@@ -630,9 +630,8 @@ namespace com.CryptoTools
 		}
 		public void importXmlKey(string key)
 		{
-			CspParameters cspParams = new CspParameters();
-			cspParams.Flags = CspProviderFlags.UseDefaultKeyContainer;
-			RSA = new RSACryptoServiceProvider(cspParams);
+			// own key, so that the default container's key is not overwritten
+			RSA = new RSACryptoServiceProvider();
 			RSA.FromXmlString(key);
 
 		}
@@ -642,9 +641,8 @@ namespace com.CryptoTools
 		}
 		public void GenerateKeyPair()
 		{
-			CspParameters cspParams = new CspParameters();
-			cspParams.Flags = CspProviderFlags.UseDefaultKeyContainer;
-			RSA = new RSACryptoServiceProvider(cspParams);
+			// a fresh key pair, not the one kept in the default container
+			RSA = new RSACryptoServiceProvider();
 			
 
 		}

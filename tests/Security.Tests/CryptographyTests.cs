@@ -115,6 +115,9 @@ namespace Security.Tests
 			rsa.GenerateKeyPair();
 			rsa.EncryptText("attack at dawn");
 			Assert.Equal("attack at dawn", rsa.DecryptText(rsa.Result));
+			CryptoRSA second = new CryptoRSA();
+			second.GenerateKeyPair();
+			Assert.NotEqual(rsa.xmlExportKey(false), second.xmlExportKey(false));
 		}
 
 		[Fact]
