@@ -865,18 +865,18 @@ namespace com.CryptoTools
 			//copy byte array to char array
 			btSource.CopyTo(arrString,0);
 
-			string sb1 = new string(arrString);
+			string dataIn = new string(arrString);
 
-			Decrypt(sb1);
+			Decrypt(dataIn);
 			
 			if(targetFilename == null || targetFilename.Equals(""))
 				return;
 
-			FileStream fsEncrypted = new FileStream(targetFilename,
+			FileStream fsDecrypt = new FileStream(targetFilename,
 				FileMode.Create,FileAccess.Write);
 			// write out decrypted file
-			fsEncrypted.Write(Result, 0, Result.Length);
-			fsEncrypted.Close();
+			fsDecrypt.Write(Result, 0, Result.Length);
+			fsDecrypt.Close();
 			
 		}
 
