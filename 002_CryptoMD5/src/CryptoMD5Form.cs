@@ -224,7 +224,6 @@ namespace CryptoMD5
 			com.CryptoTools.CryptoMD5 md5 = new com.CryptoTools.CryptoMD5();
 			// The path is read from the label, which Browse fills only after an OK result; until
 			// then it still holds its initial empty text.
-			// The path is the label's text, so whatever it shows is hashed.
 			md5_file.Text = md5.EncryptFile(filename.Text);
 		
 		}
